@@ -238,7 +238,7 @@ Partial Class NS_BedAllocation
                 End If
             End If
 
-            _genFun.ConvertToDate(txtOccuppiedDate.Value, oBedAllocationDto.OccupyDate, "dd/MM/yyyy hh:mm:ss tt")
+            ConvertToDate(txtOccuppiedDate.Value, oBedAllocationDto.OccupyDate, "dd/MM/yyyy hh:mm:ss tt")
             Dim ChkOccupiedDate As String = oInpatientBLL.CheckOccupDate(oBedAllocationDto.OccupyDate, Div_IP_Number.InnerText)
             Select Case ChkOccupiedDate
                 Case "LG"
@@ -262,7 +262,7 @@ Partial Class NS_BedAllocation
             If dtCurrentDateTable.Rows.Count > 0 Then
                 If Not IsDBNull(dtCurrentDateTable.Rows(0).Item("CurrentDate")) Then
                     Dim Currentdate As String = CType(dtCurrentDateTable.Rows(0).Item("CurrentDate"), String)
-                    _genFun.ConvertToDate(Currentdate, dtcurrentdate, "dd/MM/yyyy hh:mm:ss tt")
+                    ConvertToDate(Currentdate, dtcurrentdate, "dd/MM/yyyy hh:mm:ss tt")
                     If DateTime.Compare(oBedAllocationDto.OccupyDate, dtcurrentdate) > 0 Then
                         _genFun.RunScript(Me, "ShowError('Warning', 'Occupied date cannot be greater than current date & time')", )
                         btSave.Enabled = True
@@ -440,7 +440,7 @@ Partial Class NS_BedAllocation
             Return DateTime.TryParseExact(sDate, _
                                           sDateFormat, _
                                           System.Globalization.CultureInfo.InvariantCulture, _
-                                          Globalization.DateTimeStyles.AdjustToUniversal, _
+                                          System.Globalization.DateTimeStyles.AdjustToUniversal, _
                                           dReturnDate)
 
         Catch ex As Exception
