@@ -703,6 +703,34 @@ Partial Class NS_BedAllocation
     End Function
 
 
+    <WebMethod()>
+    Public Shared Function SearchBed(ByVal paramData As Dictionary(Of String, String)) As List(Of Dictionary(Of String, String))
+        Dim oGen As New GenFunction
+        Dim oInpatientBLL As New InPatientBLL
+        Dim beds As New List(Of Dictionary(Of String, String))
+        ' the answer's names and the SearchRoom columns they come from
+        Dim fields(,) As String = {{"bdcode", "BD_CODE"}, {"bedno", "BDC_NO"}, {"ns", "NSC_DESC"}, {"rtcode", "RT_CODE"}, {"rt", "RTC_DESC"}, _
+            {"category", "RTC_CATEGORY"}, {"icu", "RTC_ICU"}, {"multi", "BDC_MULTIOCCUP"}, {"catgchange", "BDC_ALLOWCATGCHANGE"}, {"occupied", "OCCUPIED"}}
+
+        Try
+            ' beds that are free, or shared
+            For Each oRow As DataRow In oInpatientBLL.SearchRoom(paramData("search"), paramData("rtCode"), "", "").Rows
+                If oRow("OCCUPIED") = 0 Or oRow("BDC_MULTIOCCUP") = "Y" Then
+                    Dim bed As New Dictionary(Of String, String)
+                    For i As Integer = 0 To fields.GetUpperBound(0)
+                        bed.Add(fields(i, 0), oRow(fields(i, 1)).ToString)
+                    Next
+                    beds.Add(bed)
+                End If
+            Next
+        Catch ex As Exception
+            oGen.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , " & "Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex)
+        End Try
+
+        Return beds
+    End Function
+
+
     Private Sub RunScript(ByVal Script As String, Optional ByVal addScriptTag As Boolean = False)
         If addScriptTag Then
             Script = "$(document).ready(function() {" & _

@@ -1056,7 +1056,10 @@ Public Class ns_bedallocation_aspx
         Me.UpdatePanel2 = __ctrl
         __ctrl.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf Me.__BuildControl__control4))
         __ctrl.ID = "UpdatePanel2"
-        CType(__ctrl, IAttributeAccessor).SetAttribute("style", "width:100%")
+        ' Mono's UpdatePanel does not implement IAttributeAccessor, and there the cast aborts the process.
+        If TypeOf __ctrl Is IAttributeAccessor Then
+            CType(__ctrl, IAttributeAccessor).SetAttribute("style", "width:100%")
+        End If
         Return __ctrl
     End Function
 
