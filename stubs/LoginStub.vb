@@ -21,7 +21,7 @@ Public Class LoginStub
             For Each sField As String In Fields
                 context.Session(sField) = context.Request.Form(sField)
             Next
-            context.Response.Redirect(If(sReturnUrl.StartsWith("/"), sReturnUrl, "/"), False)
+            context.Response.Redirect(If(sReturnUrl.StartsWith("/"), sReturnUrl, "/Login.aspx"), False)
             Exit Sub
         End If
         context.Response.ContentType = "text/html"
