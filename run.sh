@@ -1,11 +1,10 @@
 #!/usr/bin/env bash
 # The project's one command, on Debian 12 as root:
-#   bash run.sh test    install what is missing, (re)create the database from db/, build, run the tests
+#   bash run.sh test    install what is missing, (re)create the database from db/, build, start the site, run the tests
 #   bash run.sh start   install what is missing, create the database if absent, build, serve the site
 set -euo pipefail
 cd "$(dirname "$0")"
 root=$(pwd)
-export MONO_IOMAP=all
 
 need=()
 command -v mono >/dev/null || need+=(mono-complete)
