@@ -37,7 +37,7 @@ export SITE_URL=http://127.0.0.1:$PORT
 start_site() {
     mkdir -p $run
     [ -f $run/nginx.pid ] && kill "$(cat $run/nginx.pid)" 2>/dev/null || true
-    pkill -f "fastcgi-mono-server4.exe /applications=/:$root/src/" || true
+    pkill -f "fastcgi-mono-server4.exe .*/socket=tcp:127.0.0.1:$FASTCGI_PORT" || true
     sleep 1
     nohup fastcgi-mono-server4 /applications=/:$root/src/ /socket=tcp:127.0.0.1:$FASTCGI_PORT >$run/fastcgi.log 2>&1 &
     cat >$run/nginx.conf <<CONF
