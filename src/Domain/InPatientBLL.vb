@@ -7,6 +7,8 @@ Namespace Cylaza.Mediware.CAS.Domain
     Public Class InPatientBLL
         ''' <summary>Rows of rmall that hold a bed now.</summary>
         Private Const Held As String = "m.rmd_relesedate is null"
+        ''' <summary>How many hold bed b now, as OCCUPIED.</summary>
+        Private Const Occupied As String = "(select count(*) from rmall m where m.bd_code = b.bd_code and " & Held & ")::int as occupied "
 
         ''' <summary>
         ''' The admission, its doctor and package, and the patient's current bed; a given bed code
@@ -30,7 +32,7 @@ Namespace Cylaza.Mediware.CAS.Domain
         Public Function SearchRoom(ByVal sSearch As String, ByVal sRoomType As String, ByVal sNsCode As String, ByVal sBedCode As String) As DataTable
             Return SqlHelper.GetDataTable("select b.bd_code, b.bdc_no, b.ns_code, n.nsc_desc, b.rt_code, t.rtc_desc, t.rtc_category, " &
                 "t.rtc_icu, b.bdc_multioccup, b.bdc_allowcatgchange, " &
-                "(select count(*) from rmall m where m.bd_code = b.bd_code and " & Held & ")::int as occupied " &
+                Occupied &
                 "from bed b join nursing_station n on n.ns_code = b.ns_code join room_type t on t.rt_code = b.rt_code " &
                 "where (@p0 = '' or b.bdc_no ilike '%' || @p0 || '%' or t.rtc_desc ilike '%' || @p0 || '%' or n.nsc_desc ilike '%' || @p0 || '%') " &
                 "and (@p1 = '' or b.rt_code = @p1) and (@p2 = '' or b.ns_code = @p2) and (@p3 = '' or b.bd_code = @p3) " &
@@ -92,7 +94,7 @@ Namespace Cylaza.Mediware.CAS.Domain
             Try
                 Using cn As NpgsqlConnection = SqlHelper.OpenConnection(), tx As NpgsqlTransaction = cn.BeginTransaction()
                     Dim dtBed As DataTable = SqlHelper.GetDataTable(cn, "select b.bd_code, b.ns_code, " &
-                        "(select count(*) from rmall m where m.bd_code = b.bd_code and " & Held & ")::int as occupied " &
+                        Occupied &
                         "from bed b where b.bdc_no = @p0", oDto.BedNo)
                     If dtBed.Rows.Count = 0 Then Return "Bed " & oDto.BedNo & " does not exist"
                     Dim bOccupied As Boolean = dtBed.Rows(0)("occupied") > 0
