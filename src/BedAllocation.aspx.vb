@@ -71,7 +71,7 @@ Partial Class NS_BedAllocation
             sDoctorName = Request("DoCode")
         End If
         Try
-            If sPatientNo.Length > 0 Then
+            If Not String.IsNullOrEmpty(sPatientNo) Then
 
                 oIPDetails = oPatientBLL.GetPatientById(sPatientNo)
                 Div_Patient_ID.InnerText = sPatientNo
@@ -105,7 +105,7 @@ Partial Class NS_BedAllocation
 
             Dim oPatientAdmitDate As DateTime = New DateTime
             Dim CheckAdmissionDate As Boolean = False
-            If sIPNumber.Length > 0 Then
+            If Not String.IsNullOrEmpty(sIPNumber) Then
                 oBedDetails = oInPatientBLL.GetPatientBedInfoById(sIPNumber, "")
                 Div_Admission_Date.InnerText = _genFun.GetDateString((oBedDetails.Rows(0).Item("Admission_Date")), "dd/MM/yyyy hh:mm:ss tt")
                 sDoctorName = oBedDetails.Rows(0).Item("Doctor_Name")
@@ -418,6 +418,7 @@ Partial Class NS_BedAllocation
 
             Dim _oGenFunction As New GenFunction
             _oGenFunction.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , " & "Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex)
+            _oGenFunction.RunScript(Me, "ShowError('Error', 'Failed to allocate bed')")
         End Try
 
     End Sub
