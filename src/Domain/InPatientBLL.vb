@@ -6,7 +6,7 @@ Namespace Cylaza.Mediware.CAS.Domain
     ''' <summary>Admissions' beds: the current ones, the search for a bed and the allocation itself.</summary>
     Public Class InPatientBLL
         ''' <summary>Rows of rmall that hold a bed now.</summary>
-        Private Const Held As String = "m.rmd_relesedate is null"
+        Friend Const Held As String = "m.rmd_relesedate is null"
         ''' <summary>How many hold bed b now, as OCCUPIED.</summary>
         Private Const Occupied As String = "(select count(*) from rmall m where m.bd_code = b.bd_code and " & Held & ")::int as occupied "
 
