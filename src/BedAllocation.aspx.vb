@@ -22,7 +22,6 @@ Partial Class NS_BedAllocation
             sScript = sScript & "$('#divMessage').show();"
             If bAutoHide Then sScript = sScript & "$('#divMessage').delay(6000).fadeOut('slow');"
         End If
-        Dim _genFun As New GenFunction
         _genFun.RunScript(Me, sScript)
     End Sub
 
@@ -39,8 +38,7 @@ Partial Class NS_BedAllocation
 
         If sFrom = "LM" Then
             If txtPatientId.Value.Trim() <> "" Then
-                Dim oconvtPT As New Cylaza.Mediware.CAS.Domain.PatientBLL
-                txtPatientId.Value = oconvtPT.PatientNumberConvert(txtPatientId.Value.Trim())
+                txtPatientId.Value = oPatientBLL.PatientNumberConvert(txtPatientId.Value.Trim())
 
                 oGenFunction.RunScript(Me, "$('#txtPatientId').val('" + HttpUtility.JavaScriptStringEncode(txtPatientId.Value) + "');", True)
 
@@ -101,10 +99,7 @@ Partial Class NS_BedAllocation
                 End If
                 Div_Patient_Name.InnerHtml = HttpUtility.HtmlEncode(sPtName) & "&nbsp;,&nbsp;  <span>" & HttpUtility.HtmlEncode(sBedNumber) & "</span>"
             End If
-            Dim _genFun As New GenFunction
 
-            Dim oPatientAdmitDate As DateTime = New DateTime
-            Dim CheckAdmissionDate As Boolean = False
             If Not String.IsNullOrEmpty(sIPNumber) Then
                 oBedDetails = oInPatientBLL.GetPatientBedInfoById(sIPNumber, "")
                 Div_Admission_Date.InnerText = _genFun.GetDateString((oBedDetails.Rows(0).Item("Admission_Date")), "dd/MM/yyyy hh:mm:ss tt")
@@ -272,12 +267,11 @@ Partial Class NS_BedAllocation
                 End If
             End If
 
-            Dim oinPaientbll As New Cylaza.Mediware.CAS.Domain.InPatientBLL
             Dim dtExistingBedallocate As New DataTable
             Dim dtExistingBedallocateC As New DataTable
             Dim Strmsg As String = ""
             If SelAllocationFor.SelectedValue = "01" Then
-                dtExistingBedallocateC = oinPaientbll.GetExistingBedDetailsByIpNo(Div_IP_Number.InnerText, "P")
+                dtExistingBedallocateC = oInpatientBLL.GetExistingBedDetailsByIpNo(Div_IP_Number.InnerText, "P")
                 If dtExistingBedallocateC.Rows.Count > 0 Then
                     Strmsg = dtExistingBedallocateC.Rows(0).Item("ICU").ToString().Trim()
                     If Strmsg = "Y" Then
@@ -288,7 +282,7 @@ Partial Class NS_BedAllocation
             End If
 
             If hdnDuplicateSaveBool.Value <> "True" Then
-                dtExistingBedallocate = oinPaientbll.GetExistingBedDetailsByIpNo(Div_IP_Number.InnerText, "B")
+                dtExistingBedallocate = oInpatientBLL.GetExistingBedDetailsByIpNo(Div_IP_Number.InnerText, "B")
                 If dtExistingBedallocate.Rows.Count > 0 Then
                     If LoadSpecificRights() = False Then
                         txtsearch.Disabled = True
@@ -315,7 +309,6 @@ Partial Class NS_BedAllocation
             Dim sUserCode As String = ""
             Dim sRoomtype As String = ""
             Dim sNursing As String = ""
-            Dim sRoomCate As String = ""
             Dim sPatientNo As String = ""
 
             Dim From As String = Request("From")
@@ -338,7 +331,6 @@ Partial Class NS_BedAllocation
             sNursing = Div_BedShift_Nursing_Station.InnerText
             sRoomtype = Hid_Room_Type.Value
             sPatientNo = sDtlPtNo
-            sRoomCate = Hid_Bed_Code.Value
             If Not sipno = "" And Not sBedCode = "" And Not sUserCode = "" And Not sRoomtype = "" And Not sNursing = "" And Not sPatientNo = "" Then
                 oBedAllocationDto.IpNo = sipno
                 oBedAllocationDto.BedNo = sBedCode
@@ -374,15 +366,15 @@ Partial Class NS_BedAllocation
                 End If
                 If Hid_MultiOccup.Value = "Y" Then
                     If AllocatePatientBedtoBystander = True Then
-                        IsSuccess = oinPaientbll.SaveBedAllocation(oBedAllocationDto, "Y")
+                        IsSuccess = oInpatientBLL.SaveBedAllocation(oBedAllocationDto, "Y")
                     Else
-                        IsSuccess = oinPaientbll.SaveBedAllocation(oBedAllocationDto, "Y", False)
+                        IsSuccess = oInpatientBLL.SaveBedAllocation(oBedAllocationDto, "Y", False)
                     End If
                 Else
                     If AllocatePatientBedtoBystander = True Then
-                        IsSuccess = oinPaientbll.SaveBedAllocation(oBedAllocationDto)
+                        IsSuccess = oInpatientBLL.SaveBedAllocation(oBedAllocationDto)
                     Else
-                        IsSuccess = oinPaientbll.SaveBedAllocation(oBedAllocationDto, "N", False)
+                        IsSuccess = oInpatientBLL.SaveBedAllocation(oBedAllocationDto, "N", False)
                     End If
                 End If
                 _genFun.RunScript(Me, "DrawDatePicker();")
@@ -477,7 +469,6 @@ Partial Class NS_BedAllocation
         End Try
     End Function
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim _genFun As New GenFunction
         _genFun.CheckSession()
 
         Dim oinPaientbll As New Cylaza.Mediware.CAS.Domain.InPatientBLL
@@ -547,7 +538,6 @@ Partial Class NS_BedAllocation
                     dtRmall = oInpatientBLL.GetRmallDetails(Hid_Bed_Code.Value)
                     If dtRmall.Rows.Count > 0 Then
                         Dim sb As New StringBuilder
-                        Dim dtName As New DataTable
                         Dim sNames As String = ""
 
                         Dim i As Integer = 1
@@ -600,8 +590,6 @@ Partial Class NS_BedAllocation
     Protected Sub btnContinueSave_ServerClick(sender As Object, e As EventArgs) Handles btnContinueSave.ServerClick
         ' Confirm Save ok button press this function is written  
         Try
-            Dim btnsender As Object = Session("btnSender")
-            Dim btnarg = CType(Session("btnEventArg"), EventArgs)
             SelAllocationFor.Focus()
             hdPatientBedtoBystander.Value = "True"
             If hdnRoomTypeVal.Value = "1" Then
@@ -637,7 +625,6 @@ Partial Class NS_BedAllocation
     <WebMethod()>
     Public Shared Function GetPatientOccupied(ByVal paramData As Dictionary(Of String, String)) As Dictionary(Of String, String)
         Dim oOccupied As New DataTable
-        Dim _oRefundRequestBLL = New Cylaza.Mediware.CAS.Domain.RefundRequestBLL
         Dim oGen As New GenFunction
         Dim oInpatientBll As New IPAdmissionBLL
         Dim dictionary As New Dictionary(Of String, String)
@@ -667,7 +654,6 @@ Partial Class NS_BedAllocation
 
     <WebMethod()>
     Public Shared Function GetBedPackage(ByVal paramData As Dictionary(Of String, String)) As Dictionary(Of String, String)
-        Dim _oRefundRequestBLL As New RefundRequestBLL
         Dim pkcode As Integer = 0
         Dim oGen As New GenFunction
         Dim oBedShiftlistBLL As New BedShiftListBLL
@@ -776,10 +762,7 @@ Partial Class NS_BedAllocation
     End Sub
 
     Private Sub EditDelRights(Optional ByVal sFrom As String = "")
-        Dim oMenuBLL As New MenuBLL
-        Dim dtMenuRights As New DataTable
 
-        Dim sText As New StringBuilder
         Dim _userRightsDto As New UserRightsDto
         Dim _userProfileDal As New Cylaza.Mediware.CAS.SqlDataLayer.UserProfileDAL
         If Request("From") = "IP" Then
