@@ -29,7 +29,7 @@ Partial Class NS_BedAllocation
         Dim sAdmitDate As String
         Dim sPtName As String = ""
         Dim oPatientBLL As New Cylaza.Mediware.CAS.Domain.PatientBLL
-        Dim sBedNumber, sDoctorName, sIPNumber, sPatientNo, sNursingStation As String
+        Dim sBedNumber, sGenderAge, sDoctorName, sIPNumber, sPatientNo, sNursingStation As String
         Dim oIPDetails, oBedDetails As New DataTable
         Dim oInPatientBLL As New Cylaza.Mediware.CAS.Domain.InPatientBLL
         Dim sRoomtype, sRoom As String
@@ -77,27 +77,27 @@ Partial Class NS_BedAllocation
                 sPtName = StrConv(oIPDetails.Rows(0).Item("PTC_PTNAME").ToString().Replace("..", "."), VbStrConv.ProperCase)
                 Div_Admission_Date.InnerText = sAdmitDate
                 Div_IP_Number.InnerText = sIPNumber
-                sBedNumber = oIPDetails.Rows(0).Item("Gender") + "/"
+                sGenderAge = oIPDetails.Rows(0).Item("Gender") + "/"
 
                 If oIPDetails.Rows(0).Item("PTN_YEARAGE") > 0 Then
-                    If sBedNumber <> "" Then
-                        sBedNumber = sBedNumber & " "
+                    If sGenderAge <> "" Then
+                        sGenderAge = sGenderAge & " "
                     End If
-                    sBedNumber = sBedNumber & oIPDetails.Rows(0).Item("PTN_YEARAGE") & "Y"
+                    sGenderAge = sGenderAge & oIPDetails.Rows(0).Item("PTN_YEARAGE") & "Y"
                 End If
                 If oIPDetails.Rows(0).Item("PTN_MONTHAGE") > 0 Then
-                    If sBedNumber <> "" Then
-                        sBedNumber = sBedNumber & " "
+                    If sGenderAge <> "" Then
+                        sGenderAge = sGenderAge & " "
                     End If
-                    sBedNumber = sBedNumber & oIPDetails.Rows(0).Item("PTN_MONTHAGE") & "M"
+                    sGenderAge = sGenderAge & oIPDetails.Rows(0).Item("PTN_MONTHAGE") & "M"
                 End If
                 If oIPDetails.Rows(0).Item("PTN_DAYAGE") > 0 Then
-                    If sBedNumber <> "" Then
-                        sBedNumber = sBedNumber & " "
+                    If sGenderAge <> "" Then
+                        sGenderAge = sGenderAge & " "
                     End If
-                    sBedNumber = sBedNumber & oIPDetails.Rows(0).Item("PTN_DAYAGE") & "D"
+                    sGenderAge = sGenderAge & oIPDetails.Rows(0).Item("PTN_DAYAGE") & "D"
                 End If
-                Div_Patient_Name.InnerHtml = HttpUtility.HtmlEncode(sPtName) & "&nbsp;,&nbsp;  <span>" & HttpUtility.HtmlEncode(sBedNumber) & "</span>"
+                Div_Patient_Name.InnerHtml = HttpUtility.HtmlEncode(sPtName) & "&nbsp;,&nbsp;  <span>" & HttpUtility.HtmlEncode(sGenderAge) & "</span>"
             End If
 
             If Not String.IsNullOrEmpty(sIPNumber) Then
@@ -269,12 +269,12 @@ Partial Class NS_BedAllocation
 
             Dim dtExistingBedallocate As New DataTable
             Dim dtExistingBedallocateC As New DataTable
-            Dim Strmsg As String = ""
+            Dim sPatientBedICU As String = ""
             If SelAllocationFor.SelectedValue = "01" Then
                 dtExistingBedallocateC = oInpatientBLL.GetExistingBedDetailsByIpNo(Div_IP_Number.InnerText, "P")
                 If dtExistingBedallocateC.Rows.Count > 0 Then
-                    Strmsg = dtExistingBedallocateC.Rows(0).Item("ICU").ToString().Trim()
-                    If Strmsg = "Y" Then
+                    sPatientBedICU = dtExistingBedallocateC.Rows(0).Item("ICU").ToString().Trim()
+                    If sPatientBedICU = "Y" Then
                         hdPatientBedtoBystander.Value = "False"
                         AllocatePatientBedtoBystander = False
                     End If
@@ -291,7 +291,7 @@ Partial Class NS_BedAllocation
                         Exit Sub
                     Else
                         If dtExistingBedallocate.Rows.Count >= 1 Then
-                            If Strmsg <> "Y" Then
+                            If sPatientBedICU <> "Y" Then
                                 Dim sb As New StringBuilder
                                 sb = sb.Append("<div style='text-align: center;'>" & "Bystander already have bed, allocate this bed also?" & "</div></br>")
                                 DuplicateMsgContianerByStander.InnerHtml = sb.ToString
@@ -304,7 +304,7 @@ Partial Class NS_BedAllocation
             End If
 
             Dim sipno As String = ""
-            Dim sBedCode As String = ""
+            Dim sBedNo As String = ""
             Dim salloctype As String = ""
             Dim sUserCode As String = ""
             Dim sRoomtype As String = ""
@@ -326,14 +326,14 @@ Partial Class NS_BedAllocation
             End If
 
             sipno = Div_IP_Number.InnerText
-            sBedCode = Div_BedShift_Bed_Number.InnerText
+            sBedNo = Div_BedShift_Bed_Number.InnerText
             sUserCode = Session("UserCode").ToString()
             sNursing = Div_BedShift_Nursing_Station.InnerText
             sRoomtype = Hid_Room_Type.Value
             sPatientNo = sDtlPtNo
-            If Not sipno = "" And Not sBedCode = "" And Not sUserCode = "" And Not sRoomtype = "" And Not sNursing = "" And Not sPatientNo = "" Then
+            If Not sipno = "" And Not sBedNo = "" And Not sUserCode = "" And Not sRoomtype = "" And Not sNursing = "" And Not sPatientNo = "" Then
                 oBedAllocationDto.IpNo = sipno
-                oBedAllocationDto.BedNo = sBedCode
+                oBedAllocationDto.BedNo = sBedNo
                 oBedAllocationDto.AllocationType = salloctype
                 oBedAllocationDto.UserCode = sUserCode
                 oBedAllocationDto.PtNo = sPatientNo
@@ -471,9 +471,9 @@ Partial Class NS_BedAllocation
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         _genFun.CheckSession()
 
-        Dim oinPaientbll As New Cylaza.Mediware.CAS.Domain.InPatientBLL
+        Dim oInPatientBLL As New Cylaza.Mediware.CAS.Domain.InPatientBLL
         Dim dtExistingBedallocate As New DataTable
-        dtExistingBedallocate = oinPaientbll.GetExistingBedDetailsByIpNo(Div_IP_Number.InnerText, "B")
+        dtExistingBedallocate = oInPatientBLL.GetExistingBedDetailsByIpNo(Div_IP_Number.InnerText, "B")
         If dtExistingBedallocate.Rows.Count > 0 Then
             If dtExistingBedallocate.Rows.Count >= 1 Then
                 _genFun.RunScript(Me, "$('#SelAllocationFor').val('00');$('#SelAllocationFor').attr('disabled','disabled');", True)
@@ -541,7 +541,7 @@ Partial Class NS_BedAllocation
                         Dim sNames As String = ""
 
                         Dim i As Integer = 1
-                        Dim dvName As New DataTable
+                        Dim dtName As New DataTable
                         dtRmall.Columns.Remove("RMC_OCCUPBY")
                         dtRmall.Columns.Remove("RMC_OCCUPTYPE")
                         dtRmall.Columns.Remove("RMN_NO")
@@ -551,9 +551,9 @@ Partial Class NS_BedAllocation
                         dtRmall.Columns.Remove("RMD_RELESEDATE")
                         dtRmall.Columns.Remove("RMC_RELESETYPE")
                         dtRmall.Columns.Remove("RMC_RLNO")
-                        dvName = dtRmall.DefaultView.ToTable(True, "PT_NO", "Ptc_PtName")
+                        dtName = dtRmall.DefaultView.ToTable(True, "PT_NO", "Ptc_PtName")
 
-                        For Each oRowName In dvName.Rows
+                        For Each oRowName In dtName.Rows
                             sb = sb.Append("" & If(i < 10, "&nbsp;", "") & i & ". " & HttpUtility.HtmlEncode(IIf(IsDBNull(oRowName("Ptc_PtName")) = True, "", StrConv(oRowName("Ptc_PtName"), VbStrConv.ProperCase))) & "</br> ")
                             i += 1
                         Next
@@ -626,13 +626,13 @@ Partial Class NS_BedAllocation
     Public Shared Function GetPatientOccupied(ByVal paramData As Dictionary(Of String, String)) As Dictionary(Of String, String)
         Dim oOccupied As New DataTable
         Dim oGen As New GenFunction
-        Dim oInpatientBll As New IPAdmissionBLL
+        Dim oIPAdmissionBLL As New IPAdmissionBLL
         Dim dictionary As New Dictionary(Of String, String)
 
         Dim pnames As String = ""
         Try
 
-            oOccupied = oInpatientBll.GetOccupiedBedDetails(paramData("bdcode"), paramData("hocode"))
+            oOccupied = oIPAdmissionBLL.GetOccupiedBedDetails(paramData("bdcode"), paramData("hocode"))
 
             If oOccupied.Rows.Count > 0 Then
                 For i As Integer = 0 To oOccupied.Rows.Count - 1
@@ -737,9 +737,9 @@ Partial Class NS_BedAllocation
             txtOccuppiedDate.Value = DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture)
 
             'this code for verifying the patient is not having any otherbed (if have means bystander bed only so dont allow the patient change means need a 202 case like that)
-            Dim oinPaientbll As New Cylaza.Mediware.CAS.Domain.InPatientBLL
+            Dim oInPatientBLL As New Cylaza.Mediware.CAS.Domain.InPatientBLL
             Dim dtExistingBedallocate As New DataTable
-            dtExistingBedallocate = oinPaientbll.GetExistingBedDetailsByIpNo(Div_IP_Number.InnerText, "B")
+            dtExistingBedallocate = oInPatientBLL.GetExistingBedDetailsByIpNo(Div_IP_Number.InnerText, "B")
             If dtExistingBedallocate.Rows.Count > 0 Then
                 If dtExistingBedallocate.Rows.Count >= 1 Then
                     _genFun.RunScript(Me, "$('#SelAllocationFor').val('00');$('#SelAllocationFor').attr('disabled','disabled');", True)
