@@ -538,7 +538,6 @@ Partial Class NS_BedAllocation
                     dtRmall = oInpatientBLL.GetRmallDetails(Hid_Bed_Code.Value)
                     If dtRmall.Rows.Count > 0 Then
                         Dim sb As New StringBuilder
-                        Dim sNames As String = ""
 
                         Dim i As Integer = 1
                         Dim dtName As New DataTable
